@@ -128,5 +128,14 @@ Module Module_Configuration
         End Set
     End Property
 
+    Public ReadOnly Property SilentMode() As Boolean
+        Get
+            Return MyClsBlnREG_DWORD.RegIsSeted( _
+                     Microsoft.Win32.Registry.CurrentUser, _
+                         STRegLocation, _
+                             "SilentMode")
+        End Get
+    End Property
+
 End Module
 End Namespace
