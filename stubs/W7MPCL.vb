@@ -1,6 +1,5 @@
 ' Stand-in for W7MPCL, the suite's shared library, which can't be had here.
 ' Only the members that the project calls.
-
 Namespace W7MPCL
 
     ''' <summary>A Boolean option kept as a DWORD, 1 for True.</summary>

@@ -24,9 +24,7 @@ Module Ui
 
     ''' <summary>Nothing in the program sets this option, so the test writes it as the suite would.</summary>
     Sub SetSilentMode(silent As Boolean)
-        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(OptionsKey)
-            key.SetValue("SilentMode", If(silent, 1, 0), Microsoft.Win32.RegistryValueKind.DWord)
-        End Using
+        W7MPCL.MyClsBlnREG_DWORD.SetRegValue(Microsoft.Win32.Registry.CurrentUser, OptionsKey, "SilentMode", silent)
     End Sub
 
     ''' <summary>
