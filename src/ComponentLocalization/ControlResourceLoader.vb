@@ -41,6 +41,7 @@ Public Class ControlResourceLoader
                 While e.MoveNext
                     keys.Add(e.Key, e.Value)
                 End While
+                rs.Close()
 
                 If keys.Count = 0 Then Return
 

@@ -30,6 +30,7 @@ Public Class frmMain
         chkDefragRegistry.Checked = CleanerSettings.DefragRegistry
         chkShutdownAfterClean.Checked = CleanerSettings.ShutdownAfterClean
         chkDisableFinishBox.Checked = CleanerSettings.DisableFinishBox
+        chkDisableFinishBox.Enabled = Not chkShutdownAfterClean.Checked
         lblLastCleanDate.Text = "Последняя очистка: " & CleanerSettings.LastCleanDate
 
 
