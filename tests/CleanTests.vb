@@ -1,4 +1,4 @@
-''' <summary>The clean that the window runs, read from the suite tools' stand-in log (issue: the clean itself).</summary>
+''' <summary>The clean that the window runs, read from the suite tools' stand-in log.</summary>
 Public Class CleanTests
     ReadOnly Cleaners As String() = {"JunkFileCleaner.exe /auto", "RegistryCleaner.exe /auto"}
 

@@ -1,4 +1,4 @@
-''' <summary>The older launcher (issue: the older launcher).</summary>
+''' <summary>The older launcher.</summary>
 Public Class LauncherTests
     <Fact>
     Sub Launcher_RunsJunkThenRegistryCleanerThenSaysDone()

@@ -1,4 +1,4 @@
-''' <summary>The countdown window's own jobs (issue: build, start and test the window).</summary>
+''' <summary>The countdown window's own jobs.</summary>
 Public Class WindowTests
     Sub New()
         ResetOptions()
