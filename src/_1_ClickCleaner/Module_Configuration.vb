@@ -3,9 +3,6 @@ Imports System.Runtime.InteropServices
 
 Imports Microsoft.Win32
 
-Imports _1_ClickCleaner.util_Internal
-Imports COMM_BUILTIN
-
 Imports W7MPCL
 Namespace _1_ClickCleaner
 Module Module_Configuration
