@@ -5,7 +5,7 @@ Imports AppHost
 Namespace _1_ClickCleaner
 Public Class frmMain
     Const SecondCountDown As Integer = 15
-    Private FirstLoading As Boolean = False
+    Private FirstLoadingDone As Boolean = False
     
     Const WaitingSecond As Integer = 15000
     Dim DefragRegistryNow As Boolean = False
@@ -55,7 +55,7 @@ Public Class frmMain
         End If
         ' Values loaded in Load fire CheckedChanged. Until the first tick this flag keeps those
         ' events from pausing the countdown or saving settings.
-        FirstLoading = True
+        FirstLoadingDone = True
     End Sub
     Private Sub RunTask()
         Try
@@ -210,7 +210,7 @@ Public Class frmMain
     End Sub
 
     Private Sub chkDefragRegistry_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDefragRegistry.CheckedChanged, chkShutdownAfterClean.CheckedChanged, chkCleanPrivacy.CheckedChanged, chkDisableFinishBox.CheckedChanged
-        If Not FirstLoading Then Return
+        If Not FirstLoadingDone Then Return
         ' Any option change pauses the countdown.
         StartCleanner(True)
         CleanerSettings.CleanPrivacy = chkCleanPrivacy.Checked
