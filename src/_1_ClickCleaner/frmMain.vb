@@ -7,7 +7,7 @@ Public Class frmMain
     Const SecondCountDown As Integer = 15
     Private FirstLoadingDone As Boolean = False
     
-    Const WaitingSecond As Integer = 15000
+    Const WaitingMilliseconds As Integer = 15000
     Dim DefragRegistryNow As Boolean = False
     Dim DefragRegistryTip As String = "Пожалуйста, отключите дефрагментацию реестра, когда Вы создадите запланированную задачу, которую выполнит чистильщик 1 кликом при входе в систему, потому что после завершенной дефрагментации Вашего реестра требуется перезагрузка (т.е. в противном случае одна и та же задача выполнится дважды)!"
 
@@ -74,13 +74,13 @@ Public Class frmMain
 
             If chkDefragRegistry.Checked Then
                 ' When shutdown follows, defrag runs at once without asking. Otherwise the user
-                ' gets WaitingSecond ms to cancel.
+                ' gets WaitingMilliseconds to cancel.
                 If Not chkShutdownAfterClean.Checked Then
                     Dim td As New Microsoft.Samples.TaskDialog()
                     td.Width = 200
                     td.MainIcon = Microsoft.Samples.TaskDialogIcon.Warning
                     td.WindowTitle = System.Windows.Forms.Application.ProductName
-                    td.MainInstruction = "После " & WaitingSecond / 1000 & " секунд выполнится дефрагментация реестра, затем, в случае необходимости система перезагрузится, чтобы дефрагментировать Ваш реестр!"
+                    td.MainInstruction = "После " & WaitingMilliseconds / 1000 & " секунд выполнится дефрагментация реестра, затем, в случае необходимости система перезагрузится, чтобы дефрагментировать Ваш реестр!"
                     Dim defragRegistryButton As New Microsoft.Samples.TaskDialogButton
                     Dim CancelButton As New Microsoft.Samples.TaskDialogButton
                     defragRegistryButton.ButtonId = 101
@@ -144,8 +144,8 @@ Public Class frmMain
     ''' <summary>
     ''' Runs on every task-dialog notification. Only timer notifications matter: the bar spans 0 to
     ''' SecondCountDown and shows elapsed whole seconds, e.g. 9000 ms gives position 9. The bar
-    ''' fills exactly when the wait ends only while SecondCountDown equals WaitingSecond / 1000 (15
-    ''' and 15).
+    ''' fills exactly when the wait ends only while SecondCountDown equals
+    ''' WaitingMilliseconds / 1000 (15 and 15).
     ''' </summary>
     Private Function TimerElapsed(ByVal activeTaskDialog As Microsoft.Samples.ActiveTaskDialog, ByVal taskDialogNotificationArgs As Microsoft.Samples.TaskDialogNotificationArgs, ByVal state As Object) As Boolean
 
@@ -153,9 +153,9 @@ Public Class frmMain
             activeTaskDialog.SetProgressBarRange(0, SecondCountDown)
 
             activeTaskDialog.SetProgressBarPosition(CInt(taskDialogNotificationArgs.TimerTickCount / 1000))
-            ' After WaitingSecond ms the dialog is closed by clicking button 2. DefragRegistryNow,
+            ' After WaitingMilliseconds the dialog is closed by clicking button 2. DefragRegistryNow,
             ' not the returned button id, is what makes the defrag run in this case.
-            If taskDialogNotificationArgs.TimerTickCount > WaitingSecond Then
+            If taskDialogNotificationArgs.TimerTickCount > WaitingMilliseconds Then
                 DefragRegistryNow = True
                 activeTaskDialog.ClickButton(2)
 
