@@ -36,7 +36,7 @@ Public Class frmMain
 
         lblRemainSecond.Text = SecondCountDown.ToString
 
-        StartCleanner(False)
+        PauseCountdown(False)
         Visible = True
     End Sub
    
@@ -178,7 +178,7 @@ Public Class frmMain
     Private Sub btnXCreateTask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXCreateTask.Click
         ' Pause the countdown so cleaning does not begin while the task tool is open. Title and
         ' path are quoted so spaces survive.
-        StartCleanner(True)
+        PauseCountdown(True)
         If chkDefragRegistry.Checked Then
             MessageBox.Show(DefragRegistryTip, My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -196,7 +196,7 @@ Public Class frmMain
 
     Private Sub LLCleanPrivacyOptions_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLCleanPrivacyOptions.LinkClicked
         ' Pause so the options can be changed before the run starts.
-        StartCleanner(True)
+        PauseCountdown(True)
 
         Try
             Dim myProcess As New Process
@@ -212,7 +212,7 @@ Public Class frmMain
     Private Sub chkDefragRegistry_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDefragRegistry.CheckedChanged, chkShutdownAfterClean.CheckedChanged, chkCleanPrivacy.CheckedChanged, chkDisableFinishBox.CheckedChanged
         If Not FirstLoadingDone Then Return
         ' Any option change pauses the countdown.
-        StartCleanner(True)
+        PauseCountdown(True)
         CleanerSettings.CleanPrivacy = chkCleanPrivacy.Checked
         LLCleanPrivacyOptions.Enabled = chkCleanPrivacy.Checked
         CleanerSettings.DefragRegistry = chkDefragRegistry.Checked
@@ -232,9 +232,9 @@ Public Class frmMain
     Private Sub PBPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBPause.Click
         ' Tag "1" means counting (pause image shown), "0" means paused.
         If PBPause.Tag = "1" Then
-            StartCleanner(True)
+            PauseCountdown(True)
         Else
-            StartCleanner(False)
+            PauseCountdown(False)
 
         End If
 
@@ -242,8 +242,8 @@ Public Class frmMain
     ''' <summary>
     ''' True pauses the countdown, False resumes it.
     ''' </summary>
-    Private Sub StartCleanner(ByVal PauseOrStart As Boolean)
-        If PauseOrStart Then
+    Private Sub PauseCountdown(ByVal Paused As Boolean)
+        If Paused Then
             PBPause.Image = My.Resources.Start48
             PBPause.Tag = "0"
             CountdownTimer.Enabled = False
