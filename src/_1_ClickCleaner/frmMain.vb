@@ -93,7 +93,7 @@ Public Class frmMain
                     td.ShowProgressBar = True
                     td.Callback = AddressOf Me.TimerElapsed
 
-                    Dim result As DialogResult = CType(td.Show(), DialogResult)
+                    Dim result As Integer = td.Show()
                     If result = defragRegistryButton.ButtonId OrElse DefragRegistryNow Then
                         RunCleanTasks(Application.StartupPath + "\RegistryDefrag.exe", "/auto")
                         
