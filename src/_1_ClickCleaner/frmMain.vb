@@ -153,11 +153,11 @@ Public Class frmMain
             activeTaskDialog.SetProgressBarRange(0, SecondCountDown)
 
             activeTaskDialog.SetProgressBarPosition(CInt(taskDialogNotificationArgs.TimerTickCount / 1000))
-            ' After WaitingMilliseconds the dialog is closed by clicking button 2. DefragRegistryNow,
+            ' After WaitingMilliseconds the dialog is closed by clicking Cancel. DefragRegistryNow,
             ' not the returned button id, is what makes the defrag run in this case.
             If taskDialogNotificationArgs.TimerTickCount > WaitingMilliseconds Then
                 DefragRegistryNow = True
-                activeTaskDialog.ClickButton(2)
+                activeTaskDialog.ClickButton(DialogResult.Cancel)
 
             End If
         End If
