@@ -28,7 +28,7 @@ Namespace Microsoft.Samples
     Public Class ActiveTaskDialog
         Friend ReadOnly Form As New Form
         Friend ReadOnly Bar As New ProgressBar
-        Friend Result As Integer = 2
+        Friend Result As Integer = DialogResult.Cancel
 
         Public Sub SetProgressBarRange(minimum As Integer, maximum As Integer)
             Bar.Minimum = minimum
@@ -58,7 +58,7 @@ Namespace Microsoft.Samples
         Public Property ShowProgressBar As Boolean
         Public Property Callback As TaskDialogCallback
 
-        ''' <summary>Shows the dialog modally; returns the clicked button's id, 2 when cancelled.</summary>
+        ''' <summary>Shows the dialog modally; returns the clicked button's id, DialogResult.Cancel when cancelled.</summary>
         Public Function Show() As Integer
             Dim active As New ActiveTaskDialog
             Dim form As Form = active.Form
